@@ -36,7 +36,8 @@ Public Class StatusCollection
     End Function
     Public Sub Remove(ByVal item As StatusItem)
         List.Remove(item)
-        item.Parent = Nothing
+        ' Like a new item, a removed one gets its own list, so its setters still have one to draw on.
+        item.Parent = New StatusList
         Parent.DrawItems()
     End Sub
 

@@ -68,7 +68,9 @@ Public Class frmTest
         If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The file stays locked while this image is in use, because Image.FromFile keeps it
             ' open.
+            Dim old As Image = stat.CompleteImage
             stat.CompleteImage = Image.FromFile(dlg.FileName)
+            old.Dispose()
         End If
     End Sub
 
@@ -76,7 +78,9 @@ Public Class frmTest
         Dim dlg As New OpenFileDialog()
         dlg.Filter = "Images|*.gif;*.jpg;*.png"
         If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim old As Image = stat.FailedImage
             stat.FailedImage = Image.FromFile(dlg.FileName)
+            old.Dispose()
         End If
     End Sub
 
@@ -94,6 +98,8 @@ Public Class frmTest
         i = 0
         index = 0
         Failed = 0
+        If stat.FailedImage IsNot Nothing Then stat.FailedImage.Dispose()
+        If stat.CompleteImage IsNot Nothing Then stat.CompleteImage.Dispose()
         ' Image list index 0 holds "Failed.png" and index 1 holds "Tick.png". Reordering the list
         ' swaps the icons.
         stat.FailedImage = img.Images(0)

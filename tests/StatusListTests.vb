@@ -118,6 +118,13 @@ Public Class StatusListTests
         Assert.False(list.Items.Contains(item))
         Assert.Equal(-1S, list.Items.IndexOf(item))
         Assert.Equal(1, list.Items.Count)
+
+        ' A removed item can still be changed, and no longer redraws the list.
+        redraws = 0
+        item.Status = Running
+        item.Value = 50
+        item.Text = "Changed after Remove"
+        Assert.Equal(0, redraws)
     End Sub
 
     <Fact>
