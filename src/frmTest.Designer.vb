@@ -30,7 +30,7 @@ Partial Class frmTest
         Me.btnTitle = New System.Windows.Forms.Button()
         Me.btnCompleted = New System.Windows.Forms.Button()
         Me.btnFailed = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnReset = New System.Windows.Forms.Button()
         Me.img = New System.Windows.Forms.ImageList(Me.components)
         Me.Label1 = New System.Windows.Forms.Label()
         Me.stat = New Vista_GUI.StatusList()
@@ -96,15 +96,15 @@ Partial Class frmTest
         Me.btnFailed.Text = "Failed Image"
         Me.btnFailed.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btnReset
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(301, 236)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(107, 23)
-        Me.Button1.TabIndex = 7
-        Me.Button1.Text = "Reset"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnReset.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnReset.Location = New System.Drawing.Point(301, 236)
+        Me.btnReset.Name = "btnReset"
+        Me.btnReset.Size = New System.Drawing.Size(107, 23)
+        Me.btnReset.TabIndex = 7
+        Me.btnReset.Text = "Reset"
+        Me.btnReset.UseVisualStyleBackColor = True
         '
         'img
         '
@@ -206,7 +206,7 @@ Partial Class frmTest
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.ClientSize = New System.Drawing.Size(420, 336)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnReset)
         Me.Controls.Add(Me.btnFailed)
         Me.Controls.Add(Me.btnCompleted)
         Me.Controls.Add(Me.btnTitle)
@@ -233,7 +233,7 @@ Partial Class frmTest
     Friend WithEvents btnTitle As System.Windows.Forms.Button
     Friend WithEvents btnCompleted As System.Windows.Forms.Button
     Friend WithEvents btnFailed As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnReset As System.Windows.Forms.Button
     Friend WithEvents img As System.Windows.Forms.ImageList
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents StatusItem5 As Vista_GUI.StatusItem

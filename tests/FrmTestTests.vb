@@ -115,7 +115,7 @@ Public Class FrmTestTests
             form.lbl.Text = "Tasks have completed, 1 task failed"
             form.stat.LineColor = Color.Red
             form.stat.ShowTitle = False
-            form.Button1.PerformClick()
+            form.btnReset.PerformClick()
             For Each item As StatusItem In form.stat.Items
                 Assert.Equal(Pending, item.Status)
             Next
