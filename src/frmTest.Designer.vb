@@ -32,7 +32,7 @@ Partial Class frmTest
         Me.btnFailed = New System.Windows.Forms.Button()
         Me.btnReset = New System.Windows.Forms.Button()
         Me.img = New System.Windows.Forms.ImageList(Me.components)
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lblHeading = New System.Windows.Forms.Label()
         Me.stat = New Vista_GUI.StatusList()
         Me.StatusItem1 = New Vista_GUI.StatusItem(Me.components)
         Me.StatusItem2 = New Vista_GUI.StatusItem(Me.components)
@@ -113,18 +113,18 @@ Partial Class frmTest
         Me.img.Images.SetKeyName(0, "Failed.png")
         Me.img.Images.SetKeyName(1, "Tick.png")
         '
-        'Label1
+        'lblHeading
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.BackColor = System.Drawing.Color.Transparent
-        Me.Label1.Font = New System.Drawing.Font("Tahoma", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label1.ForeColor = System.Drawing.Color.White
-        Me.Label1.Location = New System.Drawing.Point(27, 18)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(253, 31)
-        Me.Label1.TabIndex = 8
-        Me.Label1.Text = "Status List Demonstration"
-        Me.Label1.UseCompatibleTextRendering = True
+        Me.lblHeading.AutoSize = True
+        Me.lblHeading.BackColor = System.Drawing.Color.Transparent
+        Me.lblHeading.Font = New System.Drawing.Font("Tahoma", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblHeading.ForeColor = System.Drawing.Color.White
+        Me.lblHeading.Location = New System.Drawing.Point(27, 18)
+        Me.lblHeading.Name = "lblHeading"
+        Me.lblHeading.Size = New System.Drawing.Size(253, 31)
+        Me.lblHeading.TabIndex = 8
+        Me.lblHeading.Text = "Status List Demonstration"
+        Me.lblHeading.UseCompatibleTextRendering = True
         '
         'stat
         '
@@ -205,7 +205,7 @@ Partial Class frmTest
         Me.BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Image)
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.ClientSize = New System.Drawing.Size(420, 336)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblHeading)
         Me.Controls.Add(Me.btnReset)
         Me.Controls.Add(Me.btnFailed)
         Me.Controls.Add(Me.btnCompleted)
@@ -235,7 +235,7 @@ Partial Class frmTest
     Friend WithEvents btnFailed As System.Windows.Forms.Button
     Friend WithEvents btnReset As System.Windows.Forms.Button
     Friend WithEvents img As System.Windows.Forms.ImageList
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblHeading As System.Windows.Forms.Label
     Friend WithEvents StatusItem5 As Vista_GUI.StatusItem
     Friend WithEvents StatusItem6 As Vista_GUI.StatusItem
 
