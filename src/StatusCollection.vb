@@ -45,7 +45,7 @@ Public Class StatusCollection
     ''' Runs after every insert, including those made through Add.
     ''' </summary>
     Protected Overrides Sub OnInsertComplete(ByVal index As Integer, ByVal value As Object)
-        MyBase.OnInsert(index, value)
+        MyBase.OnInsertComplete(index, value)
         Parent.DrawItems()
         Parent.Invalidate()
     End Sub
